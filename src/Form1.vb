@@ -188,9 +188,10 @@ Friend Class Form1
         'error handler
         cancelled = True
         Resume Next
-' Reached from the On Error GoTo above for any runtime error after the file is opened. It clears
-' every field and reports the file as invalid.
+' Reached from the On Error GoTo above for any runtime error after the file is opened. It closes
+' the file, clears every field and reports the file as invalid.
 Err_Label1:
+        FileClose(iFilenumber)
         IDText.Text = ""
         LayerText.Text = ""
         ProtectionText.Text = ""
@@ -229,7 +230,7 @@ Err_Label1:
             Case 25
                 Select Case index
                     Case 0 : answer = "11.025 KHz" 'wrong 11.025
-                    Case 1 : answer = "12.000" 'orig naff value but its whats there
+                    Case 1 : answer = "12.000 KHz"
                     Case 2 : answer = "8.000 KHz"
                     Case 3 : answer = "INVALID"
                     Case Else : answer = "INVALID"
