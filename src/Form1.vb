@@ -8,10 +8,11 @@ Friend Class Form1
     ''' </summary>
     Dim iVersion, iLayer As Object
     ''' <summary>
-    ''' addPes.exe and ffmpeg.exe are run from this folder. It must end with a backslash because the
-    ''' exe names are appended directly.
+    ''' addPes.exe and ffmpeg.exe are run from this folder, or from the one that the environment
+    ''' variable MPEGANALYSER_TOOLS names. It must end with a separator because the exe names are
+    ''' appended directly.
     ''' </summary>
-    Dim toolsPath As String = "C:\Documents and Settings\evvovo\My Documents\Sound Util\"
+    Dim toolsPath As String = If(Environment.GetEnvironmentVariable("MPEGANALYSER_TOOLS"), "C:\Documents and Settings\evvovo\My Documents\Sound Util\")
 
     ''' <summary>
     ''' Reads the first four bytes after any leading PES headers as an MPEG audio frame header and
@@ -451,9 +452,7 @@ Err_Label1:
             Else
                 Dim sNewName As String
                 If MsgBox("This will convert the file to an mp2. Do you wish to proceed?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                    ' Swaps everything after the last dot for .mp2. A name with no dot makes
-                    ' LastIndexOf return -1 and Substring throw.
-                    sNewName = FilenameBox.Text.Substring(0, FilenameBox.Text.LastIndexOf(".")) & ".mp2"
+                    sNewName = IO.Path.ChangeExtension(FilenameBox.Text, ".mp2")
 
                     Shell("""" + toolsPath + "ffmpeg.exe"" -i """ & FilenameBox.Text & """ -ab 128k -ar 48000 -ac 2 """ & sNewName & """", AppWinStyle.MinimizedFocus, False, -1)
 
@@ -499,7 +498,7 @@ Err_Label1:
     ''' </summary>
     Private Sub RemovePESHeaderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles RemovePESHeaderToolStripMenuItem.Click
-        Dim iNewSize, iSize As Integer
+        Dim iNewSize As Integer
         Dim bAllBytes(), bNewAllBytes() As Byte
         If Not My.Computer.FileSystem.FileExists(FilenameBox.Text) Then
             MsgBox("No valid file loaded")
@@ -525,16 +524,12 @@ Err_Label1:
                 bAllBytes = My.Computer.FileSystem.ReadAllBytes(FilenameBox.Text)
                 If bAllBytes(0) = 0 And bAllBytes(1) = 0 And bAllBytes(2) = 1 Then
                     'pes header found at start of file
-                    iSize = bAllBytes(4)
-                    iSize <<= 8
-                    iSize = iSize + bAllBytes(5)
                     ' Byte 8 is the header data length N.
                     iNewSize = bAllBytes(8)
-                    ' The packet length counts bytes after byte 5, and 3 + N of those are header,
-                    ' so the payload is iSize - 3 - N bytes. The upper bound is therefore iSize -
-                    ' N - 4. With iSize 2024 and N 5, 2016 bytes are copied from offset 14. Bytes
-                    ' past the end of this first packet are not kept.
-                    ReDim Preserve bNewAllBytes(iSize - (iNewSize + 4))
+                    ' The header is bytes 0 to 8 and N header bytes. Every byte after it is kept,
+                    ' so the upper bound is the file's length - N - 10. With N 5, the bytes from
+                    ' offset 14 to the end are copied.
+                    ReDim Preserve bNewAllBytes(bAllBytes.Length - (iNewSize + 10))
                     For i = 0 To bNewAllBytes.GetUpperBound(0)
                         bNewAllBytes(i) = bAllBytes(i + (9 + iNewSize))
                     Next

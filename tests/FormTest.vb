@@ -15,6 +15,8 @@ Public MustInherit Class FormTest
     Private ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString())
 
     Protected Sub New()
+        Environment.SetEnvironmentVariable("MPEGANALYSER_TOOLS", IO.Path.GetFullPath(IO.Path.Combine(
+            AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "tools", "bin")) & "/")
         IO.Directory.CreateDirectory(Folder)
         Form = New MPEGAnalyser.Form1
         Form.Show()
