@@ -402,7 +402,12 @@ Err_Label1:
     End Sub
 
     Private Sub Form1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter
-        e.Effect = DragDropEffects.All
+        ' Only dropped files are taken, as DragDrop reads the FileDrop list.
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            e.Effect = DragDropEffects.All
+        Else
+            e.Effect = DragDropEffects.None
+        End If
     End Sub
 
     Private Sub AddPESHeaderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
@@ -444,8 +449,10 @@ Err_Label1:
             If FilenameBox.Text.EndsWith(".mp2") Then
                 If MsgBox("This will overwrite the existing file. Do you wish to proceed?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     ' -y lets ffmpeg overwrite its output without prompting. Output is 128k
-                    ' bitrate, 48000 Hz, 2 channels.
-                    Shell("""" + toolsPath + "ffmpeg.exe"" -i """ & FilenameBox.Text & """ -ab 128k -ar 48000 -ac 2 -y " & """" & FilenameBox.Text & """", AppWinStyle.MinimizedFocus, False, -1)
+                    ' bitrate, 48000 Hz, 2 channels. ffmpeg cannot write over its own input, so it
+                    ' writes a new file beside the clip, which replaces the clip once ffmpeg is done.
+                    Shell("""" + toolsPath + "ffmpeg.exe"" -i """ & FilenameBox.Text & """ -ab 128k -ar 48000 -ac 2 -y " & """" & FilenameBox.Text & ".mp2""", AppWinStyle.MinimizedFocus, True, -1)
+                    If My.Computer.FileSystem.FileExists(FilenameBox.Text & ".mp2") Then My.Computer.FileSystem.MoveFile(FilenameBox.Text & ".mp2", FilenameBox.Text, True)
                     Timer1.Interval = 1000
                     Timer1.Enabled = True
                 End If
@@ -454,7 +461,7 @@ Err_Label1:
                 If MsgBox("This will convert the file to an mp2. Do you wish to proceed?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     sNewName = IO.Path.ChangeExtension(FilenameBox.Text, ".mp2")
 
-                    Shell("""" + toolsPath + "ffmpeg.exe"" -i """ & FilenameBox.Text & """ -ab 128k -ar 48000 -ac 2 """ & sNewName & """", AppWinStyle.MinimizedFocus, False, -1)
+                    Shell("""" + toolsPath + "ffmpeg.exe"" -i """ & FilenameBox.Text & """ -ab 128k -ar 48000 -ac 2 """ & sNewName & """", AppWinStyle.MinimizedFocus, True, -1)
 
                     ' Updated before the timer starts so the tick analyses the new file.
                     FilenameBox.Text = sNewName
@@ -493,12 +500,12 @@ Err_Label1:
     End Sub
 
     ''' <summary>
-    ''' Strips one leading PES header by reading the whole file into memory and writing the payload
-    ''' back over the same path.
+    ''' Strips the PES headers by reading the whole file into memory and writing the packets'
+    ''' payloads back over the same path.
     ''' </summary>
     Private Sub RemovePESHeaderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles RemovePESHeaderToolStripMenuItem.Click
-        Dim iNewSize As Integer
+        Dim iNewSize, iSize, iStart, iCount As Integer
         Dim bAllBytes(), bNewAllBytes() As Byte
         If Not My.Computer.FileSystem.FileExists(FilenameBox.Text) Then
             MsgBox("No valid file loaded")
@@ -524,15 +531,26 @@ Err_Label1:
                 bAllBytes = My.Computer.FileSystem.ReadAllBytes(FilenameBox.Text)
                 If bAllBytes(0) = 0 And bAllBytes(1) = 0 And bAllBytes(2) = 1 Then
                     'pes header found at start of file
-                    ' Byte 8 is the header data length N.
-                    iNewSize = bAllBytes(8)
-                    ' The header is bytes 0 to 8 and N header bytes. Every byte after it is kept,
-                    ' so the upper bound is the file's length - N - 10. With N 5, the bytes from
-                    ' offset 14 to the end are copied.
-                    ReDim Preserve bNewAllBytes(bAllBytes.Length - (iNewSize + 10))
-                    For i = 0 To bNewAllBytes.GetUpperBound(0)
-                        bNewAllBytes(i) = bAllBytes(i + (9 + iNewSize))
-                    Next
+                    ' Each packet's payload is appended in turn, from the packet at iStart, while
+                    ' the bytes after it start with another PES header.
+                    Do While iStart + 8 < bAllBytes.Length AndAlso bAllBytes(iStart) = 0 AndAlso bAllBytes(iStart + 1) = 0 AndAlso bAllBytes(iStart + 2) = 1
+                        iSize = bAllBytes(iStart + 4)
+                        iSize <<= 8
+                        iSize = iSize + bAllBytes(iStart + 5)
+                        ' Byte 8 is the header data length N.
+                        iNewSize = bAllBytes(iStart + 8)
+                        ' The packet length counts bytes after byte 5, and 3 + N of those are
+                        ' header, so the payload is iSize - 3 - N bytes. With iSize 2024 and N 5,
+                        ' 2016 bytes are copied from offset 14. A packet cut short by the end of the
+                        ' file gives the bytes that are there.
+                        iSize = Math.Min(iSize, bAllBytes.Length - iStart - 6)
+                        ReDim Preserve bNewAllBytes(iCount + iSize - (iNewSize + 4))
+                        For i = iCount To bNewAllBytes.GetUpperBound(0)
+                            bNewAllBytes(i) = bAllBytes(i - iCount + iStart + (9 + iNewSize))
+                        Next
+                        iCount = bNewAllBytes.Length
+                        iStart = iStart + 6 + iSize
+                    Loop
                     ' Append False replaces the file contents.
                     My.Computer.FileSystem.WriteAllBytes(FilenameBox.Text, bNewAllBytes, False)
                     ' Re-analyses the rewritten file on the next tick.

@@ -27,13 +27,13 @@ Public Class EditTests
         Reply = DialogResult.Yes
         Form.AddPESHeaderToolStripMenuItem.PerformClick()
         WaitFor(Function() Form.Multipes.Visible)
-        Assert.Equal(Audio.Length + 18, New IO.FileInfo(path).Length)
+        Assert.Equal(Audio.Length + 36, New IO.FileInfo(path).Length)
         Const question As String = "This file already contains PES headers.  Are you sure you wish to proceed?"
         Assert.Equal({"Not a valid file", question, question}, Messages)
     End Sub
 
     <Fact>
-    Public Sub RemovePesHeaderKeepsEveryByteAfterTheHeader()
+    Public Sub RemovePesHeaderKeepsThePayloadOfEveryPacket()
         Form.RemovePESHeaderToolStripMenuItem.PerformClick()
         Dim path As String = Clip("clip.mp2", Audio)
         Drop(path)
@@ -66,6 +66,7 @@ Public Class EditTests
         Form.ConvertToExpectedFomatToolStripMenuItem.PerformClick()
         WaitFor(Function() Form.SampleText.Text = "48 KHz")
         Assert.Equal({"MPEG 1", "Layer 2", "128 kbps"}, {Form.IDText.Text, Form.LayerText.Text, Form.BitRateText.Text})
+        Assert.False(IO.File.Exists(Form.FilenameBox.Text & ".mp2"))
         Const noSync As String = "Frame sync not found. The file may not be a valid mpeg clip"
         Assert.Equal({noSync, "This will convert the file to an mp2. Do you wish to proceed?",
                       noSync, "This will overwrite the existing file. Do you wish to proceed?"}, Messages)

@@ -17,13 +17,16 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub DroppingFilesAnalysesTheFirst()
+    Public Sub DroppingFilesAnalysesTheFirstAndOtherDataIsRefused()
         Dim first As String = Clip("first.mp2", Header)
         Dim e As DragEventArgs = Drop(first, Clip("second.mp2", 0, 0, 0, 0))
         Assert.Equal(DragDropEffects.All, e.Effect)
         Assert.Equal(first, Form.FilenameBox.Text)
         Assert.Equal("Layer 2", Form.LayerText.Text)
         Assert.Empty(Messages)
+        Dim text As New DragEventArgs(New DataObject(DataFormats.Text, first), 0, 0, 0, DragDropEffects.All, DragDropEffects.All)
+        GetType(Control).GetMethod("OnDragEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form, {text})
+        Assert.Equal(DragDropEffects.None, text.Effect)
     End Sub
 
     <Fact>
