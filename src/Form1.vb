@@ -451,8 +451,9 @@ Err_Label1:
                     ' -y lets ffmpeg overwrite its output without prompting. Output is 128k
                     ' bitrate, 48000 Hz, 2 channels. ffmpeg cannot write over its own input, so it
                     ' writes a new file beside the clip, which replaces the clip once ffmpeg is done.
-                    Shell("""" + toolsPath + "ffmpeg.exe"" -i """ & FilenameBox.Text & """ -ab 128k -ar 48000 -ac 2 -y " & """" & FilenameBox.Text & ".mp2""", AppWinStyle.MinimizedFocus, True, -1)
-                    If My.Computer.FileSystem.FileExists(FilenameBox.Text & ".mp2") Then My.Computer.FileSystem.MoveFile(FilenameBox.Text & ".mp2", FilenameBox.Text, True)
+                    Dim sTempName As String = FilenameBox.Text & ".mp2"
+                    Shell("""" + toolsPath + "ffmpeg.exe"" -i """ & FilenameBox.Text & """ -ab 128k -ar 48000 -ac 2 -y " & """" & sTempName & """", AppWinStyle.MinimizedFocus, True, -1)
+                    If My.Computer.FileSystem.FileExists(sTempName) Then My.Computer.FileSystem.MoveFile(sTempName, FilenameBox.Text, True)
                     Timer1.Interval = 1000
                     Timer1.Enabled = True
                 End If
