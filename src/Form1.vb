@@ -151,21 +151,14 @@ Friend Class Form1
             End If
             ProtectionText.BackColor = Color.LightGreen
 
-            Dim x As Object
             ' Top nibble of the third byte gives the bitrate index 0-15. For example, 0xC4 = 196
             ' gives 196 And 240 = 192, and 192 / 16 = 12. The masked value is a multiple of 16, so
             ' the Double result is a whole number and matches the Case labels.
-            x = (iWordHolder(2) And 240) / (256 / 16)
-            BitRateText.Text = getBitRate(iVersion, iLayer, x)
+            BitRateText.Text = getBitRate(iVersion, iLayer, (iWordHolder(2) And 240) / (256 / 16))
 
-            Dim y As Object
             ' Bits 3-2 of the third byte give the sample rate index 0-3. For example, 196 And 12 =
             ' 4, and 4 / 4 = 1, which is 48 KHz for MPEG 1.
-            y = (iWordHolder(2) And 12) / (256 / 64)
-            SampleText.Text = getSampleRate(iVersion, y)
-
-            Dim z As Object
-            z = iWordHolder(3) And 192
+            SampleText.Text = getSampleRate(iVersion, (iWordHolder(2) And 12) / (256 / 64))
 
             ' Bits 7-6 of the fourth byte (mask 192): 0 is stereo, 64 is joint stereo, 128 is dual
             ' channel, 192 is mono.
