@@ -499,7 +499,7 @@ Err_Label1:
     ''' </summary>
     Private Sub RemovePESHeaderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles RemovePESHeaderToolStripMenuItem.Click
-        Dim iNewSize, iSize, iStart, iCount As Integer
+        Dim iHeaderLength, iSize, iStart, iCount As Integer
         Dim bAllBytes(), bNewAllBytes() As Byte
         If Not My.Computer.FileSystem.FileExists(FilenameBox.Text) Then
             MsgBox("No valid file loaded")
@@ -532,15 +532,15 @@ Err_Label1:
                         iSize <<= 8
                         iSize = iSize + bAllBytes(iStart + 5)
                         ' Byte 8 is the header data length N.
-                        iNewSize = bAllBytes(iStart + 8)
+                        iHeaderLength = bAllBytes(iStart + 8)
                         ' The packet length counts bytes after byte 5, and 3 + N of those are
                         ' header, so the payload is iSize - 3 - N bytes. With iSize 2024 and N 5,
                         ' 2016 bytes are copied from offset 14. A packet cut short by the end of the
                         ' file gives the bytes that are there.
                         iSize = Math.Min(iSize, bAllBytes.Length - iStart - 6)
-                        ReDim Preserve bNewAllBytes(iCount + iSize - (iNewSize + 4))
+                        ReDim Preserve bNewAllBytes(iCount + iSize - (iHeaderLength + 4))
                         For i = iCount To bNewAllBytes.GetUpperBound(0)
-                            bNewAllBytes(i) = bAllBytes(i - iCount + iStart + (9 + iNewSize))
+                            bNewAllBytes(i) = bAllBytes(i - iCount + iStart + (9 + iHeaderLength))
                         Next
                         iCount = bNewAllBytes.Length
                         iStart = iStart + 6 + iSize
